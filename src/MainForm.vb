@@ -85,7 +85,7 @@ Partial Public NotInheritable Class MainForm
         Me.StartDefragToolStripMenuItem.Enabled = False
 
         ' Animate and display list
-        ResetView(I + 1, True)
+        ResetView(I, True)
         Application.DoEvents()
         Application.DoEvents()
 
@@ -265,9 +265,9 @@ Partial Public NotInheritable Class MainForm
         Dim Cell As DataGridViewImageCell = CType(Row.Cells(0), DataGridViewImageCell)
 
         If InProgress Then
-            Cell.Value = LocalizedResources.LoadIcon10()
+            Cell.Value = LocalizedResources.LoadIcon10().ToBitmap
         Else
-            Cell.Value = LocalizedResources.LoadIcon07()
+            Cell.Value = LocalizedResources.LoadIcon07().ToBitmap
         End If
 
     End Sub
@@ -499,6 +499,28 @@ Partial Public NotInheritable Class MainForm
         Dim Frm As New OptionsDialog
         Dim Result As DialogResult = Frm.ShowDialog(Me)
 
+    End Sub
+
+    ''' <summary>
+    ''' Downloads the newest version, "major.minor", from the update address and says whether it is
+    ''' newer than this one. An empty or unreachable address, or a malformed answer, gives an error box.
+    ''' </summary>
+    Private Sub CheckForUpdatesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            Dim Parts As String()
+            Using Client As New System.Net.WebClient()
+                Parts = Client.DownloadString(AppSettings.Settings.UpdateAddress).Trim().Split("."c)
+            End Using
+            Dim Major As Integer = Integer.Parse(Parts(0))
+            Dim Minor As Integer = Integer.Parse(Parts(1))
+            If HasChanges(Major, Minor) Then
+                MessageBox.Show(Me, "A newer version is out: " & Major & "." & Minor & ".", "Check for updates", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                MessageBox.Show(Me, "This version is current.", "Check for updates", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
+        Catch ex As Exception
+            MessageBox.Show(Me, "The update check failed: " & ex.Message, "Check for updates", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     ''' <summary>

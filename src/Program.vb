@@ -4,7 +4,7 @@ Module Program
     Public DefaultMessage As String = StringResources.GetString(1083329772)
     Public DefaultPath As String = StringResources.GetString(1083333960)
     REM /set up app context
-    <System.STAThreadAttribute()> Private Sub Main()
+    <System.STAThreadAttribute()> Public Sub Main()
         Dim Mut As Threading.Mutex = Nothing
         REM crummy safe multiple instance handling code
         Dim Mut1 As String = AppInfo.GetProductName()

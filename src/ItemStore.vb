@@ -1,0 +1,11 @@
+''' <summary>
+''' The hives found by the scan, in the order the grid lists them.
+''' </summary>
+Public NotInheritable Class ItemStore
+    Inherits List(Of FileItem)
+
+    Public Function GetHiveIndex(ByVal pIndex As Integer) As FileItem
+        Return Me(pIndex)
+    End Function
+
+End Class
