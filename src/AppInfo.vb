@@ -25,13 +25,16 @@ Public NotInheritable Class AppInfo
         Return System.Diagnostics.Process.GetCurrentProcess.ProcessName
     End Function
 
+    ' Held here for the life of the process, so that a collection can't release the named mutex.
+    Private Shared InstanceMutex As System.Threading.Mutex
+
     ''' <summary>
     ''' This returns True when the named mutex already existed, meaning another process created it
     ''' first. The name is per process name and differs from the mutex name used in Main.
     ''' </summary>
     Public Shared Function IsSingleInstance() As Boolean
         Dim OK As Boolean
-        Dim Mut As New System.Threading.Mutex(False, "RegistryDefrag4Dot3_" & GetProcessName(), OK)
+        InstanceMutex = New System.Threading.Mutex(False, "RegistryDefrag4Dot3_" & GetProcessName(), OK)
         If OK Then
             Return False
         End If

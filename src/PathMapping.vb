@@ -38,9 +38,10 @@ Public NotInheritable Class PathMapping
         If ValueLower.Length >= Me.Prefix.Length Then
             Dim FragmentLower As String = Me.Prefix
             If FragmentLower = ValueLower.Substring(0, Me.Prefix.Length) Then
-                ' The +1 skips the separator character that follows the prefix. The tail is taken
-                ' from pValue, so its original casing is kept.
-                Return Me.Root & "\" & pValue.Substring(Prefix.Length + 1, pValue.Length - (Prefix.Length + 1))
+                ' Mid counts from 1, so the +2 skips the separator character that follows the prefix,
+                ' and a value that is the prefix alone gets an empty tail. The tail is taken from
+                ' pValue, so its original casing is kept.
+                Return Me.Root & "\" & Mid(pValue, Prefix.Length + 2)
             End If
         End If
         REM look for file versions obscured by name substitution 

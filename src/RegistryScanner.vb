@@ -21,9 +21,10 @@ Public NotInheritable Class RegistryScanner
 
             Dim LM As RegistryKey = Registry.LocalMachine
             Dim InstalledKeys As RegistryKey
-            InstalledKeys = LM.OpenSubKey("SOFTWARE" _
-                ).OpenSubKey("Microsoft" _
-                ).OpenSubKey("Windows").OpenSubKey("CurrentVersion")
+            Dim SoftwareKey As RegistryKey = LM.OpenSubKey("SOFTWARE")
+            Dim MicrosoftKey As RegistryKey = SoftwareKey.OpenSubKey("Microsoft")
+            Dim WindowsKey As RegistryKey = MicrosoftKey.OpenSubKey("Windows")
+            InstalledKeys = WindowsKey.OpenSubKey("CurrentVersion")
 
             Dim Keys As RegistryKey = InstalledKeys
             Dim ValueNames As String() = Keys.GetValueNames
@@ -41,6 +42,10 @@ Public NotInheritable Class RegistryScanner
                     End Try
                 End If
             Next
+            Keys.Close()
+            WindowsKey.Close()
+            MicrosoftKey.Close()
+            SoftwareKey.Close()
 
         Catch ex As Exception
             MessageBox.Show(MDIForm, StringResources.GetString(1083331572) & ex.Message, StringResources.GetString(1083331486))

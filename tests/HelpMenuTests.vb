@@ -25,6 +25,19 @@ Public Class HelpMenuTests
     End Sub
 
     <Fact>
+    Public Sub SingleInstanceCheckKeepsItsMutexThroughACollection()
+        ' The first check runs on a thread that ends, so nothing on a stack keeps its mutex alive.
+        Dim FirstFound As Boolean = True
+        Dim First As New Threading.Thread(Sub() FirstFound = AppInfo.IsSingleInstance())
+        First.Start()
+        First.Join()
+        Assert.False(FirstFound)
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        Assert.True(AppInfo.IsSingleInstance())
+    End Sub
+
+    <Fact>
     Public Sub OptionsSavesTheAddressForTheNextStart()
         SeedEntries()
         Using Answerer As New DialogAnswerer(Sub(Dialog)

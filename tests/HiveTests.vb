@@ -43,6 +43,7 @@ Public Class HiveTests
         Dim Mapping As New PathMapping("C:", "\Device\HarddiskVolume2" & ChrW(0) & "rest")
         Assert.Equal("C:\Windows\config\SYSTEM", Mapping.ResolvePath("\DEVICE\HarddiskVolume2\Windows\config\SYSTEM"))
         Assert.Equal("", Mapping.ResolvePath("\Device\HarddiskVolume3\Windows"))
+        Assert.Equal("C:\", Mapping.ResolvePath("\Device\HarddiskVolume2"))
         Dim Drives As New Normalizer
         Assert.Equal("\tmp\hives\SYSTEM", Drives.ResolvePath("\Device\HarddiskVolume1\tmp\hives\SYSTEM"))
         Assert.Equal("", Drives.ResolvePath("\Device\HarddiskVolume9\tmp\hives\SYSTEM"))
