@@ -4,7 +4,7 @@
 Public NotInheritable Class ItemStore
     Inherits List(Of FileItem)
 
-    Public Function GetHiveIndex(ByVal pIndex As Integer) As FileItem
+    Public Function GetHive(ByVal pIndex As Integer) As FileItem
         Return Me(pIndex)
     End Function
 

@@ -380,8 +380,8 @@ Partial Class MainForm
         Me.Name = StringResources.GetString(1083329173)
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = StringResources.GetString(1083329173)
-        AddHandler Load, AddressOf Me.DgHives_Load
-        AddHandler FormClosed, AddressOf Me.DgHives_FormClosed
+        AddHandler Load, AddressOf Me.MainForm_Load
+        AddHandler FormClosed, AddressOf Me.MainForm_FormClosed
         Me.StatusStrip.ResumeLayout(False)
         Me.StatusStrip.PerformLayout()
         Me.ToolStrip1.ResumeLayout(False)

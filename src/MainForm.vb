@@ -6,7 +6,7 @@ Partial Public NotInheritable Class MainForm
     ''' Index of the next hive to analyse. Rows are added in Store order, so it is also the grid row
     ''' index.
     ''' </summary>
-    Private I As Integer
+    Private HiveIndex As Integer
     ''' <summary>
     ''' Set once any hive has been committed; it makes both the commit path and FormClosed save the
     ''' LocalMachine settings.
@@ -85,7 +85,7 @@ Partial Public NotInheritable Class MainForm
         Me.StartDefragToolStripMenuItem.Enabled = False
 
         ' Animate and display list
-        ResetView(I, True)
+        UpdateRow(HiveIndex, True)
         Application.DoEvents()
         Application.DoEvents()
 
@@ -217,7 +217,7 @@ Partial Public NotInheritable Class MainForm
     ''' <summary>
     ''' Restores a backup; both the Restore button and the Restore menu item call this.
     ''' </summary>
-    Private Sub OpenReport_Click()
+    Private Sub BtnRestore_Click()
 
         Using F As New OpenFileDialog()
             F.Filter = StringResources.GetString(1083328709)
@@ -257,11 +257,10 @@ Partial Public NotInheritable Class MainForm
     ''' </summary>
     ''' <param name="RowIndex">Row number</param>
     ''' <param name="InProgress">Bool is running or not</param>
-    Private Sub ResetView(ByVal RowIndex As Integer, ByVal InProgress As Boolean)
+    Private Sub UpdateRow(ByVal RowIndex As Integer, ByVal InProgress As Boolean)
 
         ' RowIndex must be below Rows.Count, or the indexer throws ArgumentOutOfRangeException.
-        Dim CurrentRow As DataGridViewRowCollection = _fileGrid.Rows
-        Dim Row As DataGridViewRow = CurrentRow(RowIndex)
+        Dim Row As DataGridViewRow = _fileGrid.Rows(RowIndex)
         Dim Cell As DataGridViewImageCell = CType(Row.Cells(0), DataGridViewImageCell)
 
         If InProgress Then
@@ -273,12 +272,11 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Writes text cells 3 and 4 by position, so it relies on AddDataGrid's cell order.
+    ''' Writes text cells 3 and 4 by position, so it relies on AddRow's cell order.
     ''' </summary>
-    Private Sub ResetView(ByVal RowIndex As Integer, ByVal Reused As String, ByVal Recovered As String)
+    Private Sub UpdateRow(ByVal RowIndex As Integer, ByVal Reused As String, ByVal Recovered As String)
 
-        Dim CurrentRow As DataGridViewRowCollection = _fileGrid.Rows
-        Dim Row As DataGridViewRow = CurrentRow(RowIndex)
+        Dim Row As DataGridViewRow = _fileGrid.Rows(RowIndex)
 
         Dim CellReused As DataGridViewTextBoxCell = CType(Row.Cells(3), DataGridViewTextBoxCell)
         CellReused.Value = Reused
@@ -288,37 +286,37 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
 
-    Private Sub AddDataGrid(ByVal Dg As FileItem)
+    Private Sub AddRow(ByVal Hive As FileItem)
 
-        Dim NewDg As New DataGridViewRow
+        Dim NewRow As New DataGridViewRow
 
-        NewDg.Tag = NewDg
+        NewRow.Tag = NewRow
 
         Dim CellImage As New DataGridViewImageCell
         CellImage.Value = LocalizedResources.LoadIcon11().ToBitmap
 
         ' Cells are added in column order: image, name, then indexes 2, 3 and 4.
-        NewDg.Cells.Add(CellImage)
+        NewRow.Cells.Add(CellImage)
 
         Dim CellName As New DataGridViewTextBoxCell
-        CellName.Value = Dg.HiveName
+        CellName.Value = Hive.HiveName
 
-        NewDg.Cells.Add(CellName)
+        NewRow.Cells.Add(CellName)
 
         Dim CellSize As New DataGridViewTextBoxCell
         ' The / operator gives a Double in KB, e.g. 262144 bytes -> 256.
-        CellSize.Value = (Dg.HiveSize / 1024)
-        NewDg.Cells.Add(CellSize)
+        CellSize.Value = (Hive.HiveSize / 1024)
+        NewRow.Cells.Add(CellSize)
 
         Dim CellReused As New DataGridViewTextBoxCell
         CellReused.Value = String.Empty
-        NewDg.Cells.Add(CellReused)
+        NewRow.Cells.Add(CellReused)
 
         Dim CellRecovered As New DataGridViewTextBoxCell
         CellRecovered.Value = String.Empty
-        NewDg.Cells.Add(CellRecovered)
+        NewRow.Cells.Add(CellRecovered)
 
-        _fileGrid.Rows.Add(NewDg)
+        _fileGrid.Rows.Add(NewRow)
 
     End Sub
 
@@ -330,7 +328,7 @@ Partial Public NotInheritable Class MainForm
     Public Function IsRunning() As Boolean Implements IRunState.IsRunning
 
         ' The finishing branch runs once every hive has been analysed.
-        If (I >= Hives.Store.Count()) Then
+        If (HiveIndex >= Hives.Store.Count()) Then
             Dim TotalReused As Integer = 0
             Dim TotalSize As Integer = 0
 
@@ -367,20 +365,20 @@ Partial Public NotInheritable Class MainForm
                 Return False
             End If
         Else
-            Dim CurrentHive As FileItem = Hives.Store.GetHiveIndex(I)
+            Dim CurrentHive As FileItem = Hives.Store.GetHive(HiveIndex)
             Me.TssStatus.Text = StringResources.GetString(1083330054) & CurrentHive.HiveName
             CurrentHive.Analyse()
 
             ' Update view
-            ResetView(I, False)
+            UpdateRow(HiveIndex, False)
 
             Application.DoEvents()
             Application.DoEvents()
 
-            ' Only an existing next row is marked as in progress, since ResetView indexes Rows
+            ' Only an existing next row is marked as in progress, since UpdateRow indexes Rows
             ' directly.
-            If (I < Hives.Store.Count() - 1) Then
-                ResetView(I + 1, True)
+            If (HiveIndex < Hives.Store.Count() - 1) Then
+                UpdateRow(HiveIndex + 1, True)
                 Application.DoEvents()
             End If
 
@@ -388,14 +386,14 @@ Partial Public NotInheritable Class MainForm
             ' Percent recoverable for one hive. Example: 8,388,608 size and 7,864,320 reused give
             ' 6.25, which CInt rounds to 6. A zero HiveSize makes CInt throw.
             Dim recovered As String = CStr(CInt(((CurrentHive.HiveSize - CurrentHive.HiveSizeReused) * 100) / CurrentHive.HiveSize))
-            ResetView(I, reused, recovered)
+            UpdateRow(HiveIndex, reused, recovered)
 
-            ' Runs from 10 towards 100 without reaching it. With 4 hives and I = 3 it gives 77.5,
-            ' which rounds to 78. The finishing branch sets 100.
-            Me.TssProgressBar.Value = CInt((10 + (I * 90) / Hives.Store.Count()))
+            ' Runs from 10 towards 100 without reaching it. With 4 hives and HiveIndex = 3 it gives
+            ' 77.5, which rounds to 78. The finishing branch sets 100.
+            Me.TssProgressBar.Value = CInt((10 + (HiveIndex * 90) / Hives.Store.Count()))
             Me.Update()
             ' Incremented after the row updates, so those calls used the current hive's row.
-            I += 1
+            HiveIndex += 1
 
             Application.DoEvents()
             Application.DoEvents()
@@ -410,7 +408,7 @@ Partial Public NotInheritable Class MainForm
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub DgHives_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs)
         ' Allow cross form
         Control.CheckForIllegalCrossThreadCalls = False
 
@@ -423,11 +421,11 @@ Partial Public NotInheritable Class MainForm
         Hives.LoadRegistryValues(Me)
 
         For Each Item As FileItem In Hives.Store
-            AddDataGrid(Item)
+            AddRow(Item)
         Next
     End Sub
 
-    Private Sub DgHives_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub MainForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
 
         ' Clean runs for every hive on close, whether or not anything was committed.
         For Each H As FileItem In Hives.Store
@@ -453,7 +451,7 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub BtnRestore_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Call OpenReport_Click()
+        Call BtnRestore_Click()
     End Sub
 
     Private Sub CloseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -474,7 +472,7 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub RestoreBackupToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Call OpenReport_Click()
+        Call BtnRestore_Click()
     End Sub
 
     Private Sub RegEditToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -513,7 +511,7 @@ Partial Public NotInheritable Class MainForm
             End Using
             Dim Major As Integer = Integer.Parse(Parts(0))
             Dim Minor As Integer = Integer.Parse(Parts(1))
-            If HasChanges(Major, Minor) Then
+            If IsNewer(Major, Minor) Then
                 MessageBox.Show(Me, "A newer version is out: " & Major & "." & Minor & ".", "Check for updates", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show(Me, "This version is current.", "Check for updates", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -524,21 +522,22 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     ''' <summary>
-    ''' True only when the saved major is higher, or the majors match and Current is higher than the
-    ''' running minor. Example with 2.5 running: (3,0) True, (2,6) True, (2,5) False, (1,9) False.
+    ''' True only when Major is higher than the running major, or the majors match and Minor is
+    ''' higher than the running minor. Example with 2.5 running: (3,0) True, (2,6) True, (2,5)
+    ''' False, (1,9) False.
     ''' </summary>
-    Private Function HasChanges(ByVal Saved As Integer, ByVal Current As Integer) As Boolean
+    Private Function IsNewer(ByVal Major As Integer, ByVal Minor As Integer) As Boolean
 
         ' Compare against the running version
-        If Saved > AppInfo.GetMajorVersion() Then
+        If Major > AppInfo.GetMajorVersion() Then
             Return True
         End If
 
-        If Saved <> AppInfo.GetMajorVersion() Then
+        If Major <> AppInfo.GetMajorVersion() Then
             Return False
         End If
 
-        If Current > AppInfo.GetMinorVersion() Then
+        If Minor > AppInfo.GetMinorVersion() Then
             Return True
         Else
             Return False
