@@ -71,7 +71,7 @@ Partial Public NotInheritable Class MainForm
     Private Sub BtnStart_Click()
 
         ' The box offers only OK, so the scan always goes ahead.
-        Dim Result As DialogResult = MessageBox.Show(Me, StringResources.GetString(1083329179), StringResources.GetString(1083329150), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        MessageBox.Show(Me, StringResources.GetString(1083329179), StringResources.GetString(1083329150), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         ' Set cursor
         Me.Cursor = Cursors.WaitCursor
@@ -115,8 +115,7 @@ Partial Public NotInheritable Class MainForm
                 ' Without a backup this session, the user is offered one. Declining it, or
                 ' refusing to go on after a backup that was not made, ends the commit.
                 If Not Backup Then
-                    Dim Result As DialogResult = Windows.Forms.DialogResult.None
-                    Result = MessageBox.Show(Me, StringResources.GetString(1083329511), StringResources.GetString(1083329150), MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                    Dim Result As DialogResult = MessageBox.Show(Me, StringResources.GetString(1083329511), StringResources.GetString(1083329150), MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
 
                     If Result = Windows.Forms.DialogResult.Yes Then
                         BtnBackup_Click()
@@ -169,8 +168,7 @@ Partial Public NotInheritable Class MainForm
     Private Sub BtnBackup_Click()
 
         Using FSave As New SaveFileDialog()
-            Dim D As DateTime = DateTime.Now
-            Dim DateStr As String = D.ToString(StringResources.GetString(1083329291))
+            Dim DateStr As String = DateTime.Now.ToString(StringResources.GetString(1083329291))
             Dim RegistryDefragBackup As String = StringResources.GetString(1083329316) & DateStr & StringResources.GetString(1083331142)
             FSave.FileName = RegistryDefragBackup
             FSave.AddExtension = True
@@ -477,8 +475,7 @@ Partial Public NotInheritable Class MainForm
 
     Private Sub RegEditToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim FilePath As String = Application.StartupPath
-            Dim StartInfo As ProcessStartInfo = New ProcessStartInfo(FilePath & StringResources.GetString(1083330082), String.Empty)
+            Dim StartInfo As ProcessStartInfo = New ProcessStartInfo(Application.StartupPath & StringResources.GetString(1083330082), String.Empty)
             With StartInfo
                 .CreateNoWindow = False
                 ' With ErrorDialog False, a failure to start throws into the Catch instead of
@@ -495,7 +492,7 @@ Partial Public NotInheritable Class MainForm
     Private Sub OptionsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim Frm As New OptionsDialog
-        Dim Result As DialogResult = Frm.ShowDialog(Me)
+        Frm.ShowDialog(Me)
 
     End Sub
 
@@ -548,15 +545,14 @@ Partial Public NotInheritable Class MainForm
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim Frm As New AboutDialog
-        Dim Result As DialogResult = Frm.ShowDialog(Me)
+        Frm.ShowDialog(Me)
 
     End Sub
 
     Private Sub HelpToolStripMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim FilePath As String = Program.DefaultPath
             ' Any failure to open the help path is silently ignored.
-            Dim Proc As Process = Process.Start(FilePath)
+            Process.Start(Program.HelpPath)
         Catch
         End Try
     End Sub

@@ -2,29 +2,28 @@ Module Program
 
     Public DefaultTitle As String = StringResources.GetString(1083330349)
     Public DefaultMessage As String = StringResources.GetString(1083329772)
-    Public DefaultPath As String = StringResources.GetString(1083333960)
+    Public HelpPath As String = StringResources.GetString(1083333960)
     REM /set up app context
     <System.STAThreadAttribute()> Public Sub Main()
         Dim Mut As Threading.Mutex = Nothing
         REM crummy safe multiple instance handling code
-        Dim Mut1 As String = AppInfo.GetProductName()
+        Dim MutexName As String = AppInfo.GetProductName()
         Try
             Try
                 REM test to see if the app is already running
-                Dim AlreadyRunningMutex As String = Mut1
                 ' If OpenExisting succeeds, another copy holds the product-named mutex, so this
                 ' copy shows a message and exits.
-                Mut = Threading.Mutex.OpenExisting(AlreadyRunningMutex)
+                Mut = Threading.Mutex.OpenExisting(MutexName)
                 REM application is already running (found its mutex)
                 REM display message 
-                Dim DR As DialogResult = MessageBox.Show(StringResources.GetString(1083330427) & AppInfo.GetProductName() & StringResources.GetString(1083330322))
+                MessageBox.Show(StringResources.GetString(1083330427) & AppInfo.GetProductName() & StringResources.GetString(1083330322))
                 REM kill this process
                 Environment.Exit(0)
 
             Catch
                 REM NOT running (no mutex found)
                 REM Creates an ownable mutex.
-                Mut = New Threading.Mutex(True, Mut1)
+                Mut = New Threading.Mutex(True, MutexName)
 
             End Try
             REM initialize the windows application common controls
