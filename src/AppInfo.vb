@@ -32,10 +32,10 @@ Public NotInheritable Class AppInfo
     ''' This returns True when the named mutex already existed, meaning another process created it
     ''' first. The name is per process name and differs from the mutex name used in Main.
     ''' </summary>
-    Public Shared Function IsSingleInstance() As Boolean
-        Dim OK As Boolean
-        InstanceMutex = New System.Threading.Mutex(False, "RegistryDefrag4Dot3_" & GetProcessName(), OK)
-        If OK Then
+    Public Shared Function IsAnotherInstanceRunning() As Boolean
+        Dim CreatedNew As Boolean
+        InstanceMutex = New System.Threading.Mutex(False, "RegistryDefrag4Dot3_" & GetProcessName(), CreatedNew)
+        If CreatedNew Then
             Return False
         End If
         Return True

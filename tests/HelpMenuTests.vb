@@ -28,13 +28,13 @@ Public Class HelpMenuTests
     Public Sub SingleInstanceCheckKeepsItsMutexThroughACollection()
         ' The first check runs on a thread that ends, so nothing on a stack keeps its mutex alive.
         Dim FirstFound As Boolean = True
-        Dim First As New Threading.Thread(Sub() FirstFound = AppInfo.IsSingleInstance())
+        Dim First As New Threading.Thread(Sub() FirstFound = AppInfo.IsAnotherInstanceRunning())
         First.Start()
         First.Join()
         Assert.False(FirstFound)
         GC.Collect()
         GC.WaitForPendingFinalizers()
-        Assert.True(AppInfo.IsSingleInstance())
+        Assert.True(AppInfo.IsAnotherInstanceRunning())
     End Sub
 
     <Fact>
