@@ -15,7 +15,7 @@ Public NotInheritable Class PathMapping
         For i As Integer = 0 To Prefix.Length - 1
             ' Prefix is cut at the first NUL character. If the NUL is at index 0, Prefix becomes
             ' empty, and an empty prefix matches every value.
-            If AscW(Prefix.Substring(i, 1)(0)) = 0 Then
+            If AscW(Prefix.Chars(i)) = 0 Then
                 If i > 0 Then
                     Prefix = Prefix.Substring(0, i)
                 Else
@@ -36,8 +36,7 @@ Public NotInheritable Class PathMapping
         Dim ValueLower As String = pValue.ToLower
 
         If ValueLower.Length >= Me.Prefix.Length Then
-            Dim FragmentLower As String = Me.Prefix
-            If FragmentLower = ValueLower.Substring(0, Me.Prefix.Length) Then
+            If Me.Prefix = ValueLower.Substring(0, Me.Prefix.Length) Then
                 ' Mid counts from 1, so the +2 skips the separator character that follows the prefix,
                 ' and a value that is the prefix alone gets an empty tail. The tail is taken from
                 ' pValue, so its original casing is kept.
@@ -47,7 +46,6 @@ Public NotInheritable Class PathMapping
         REM look for file versions obscured by name substitution 
         If ValueLower.Length >= StringResources.GetString(1083331496).Length _
         AndAlso Me.Prefix.Length >= StringResources.GetString(1083331496).Length _
-        AndAlso ValueLower.Substring(0, StringResources.GetString(1083331496).Length) = StringResources.GetString(1083331496) _
         AndAlso ValueLower.Substring(0, StringResources.GetString(1083331496).Length) = StringResources.GetString(1083331496) Then
             Dim Result As String = String.Empty
             Try
@@ -55,15 +53,15 @@ Public NotInheritable Class PathMapping
                 ' marker, and field 4 of Prefix must begin with a 6-character marker. The numbers
                 ' after the markers must be equal. Fields 5 onward of pValue are then joined onto
                 ' Root.
-                Dim ObscureBreak As Char() = StringResources.GetString(1083331401).ToCharArray
-                Dim PathVersion As String = ValueLower.Split(ObscureBreak)(4)
+                Dim Separators As Char() = StringResources.GetString(1083331401).ToCharArray
+                Dim PathVersion As String = ValueLower.Split(Separators)(4)
                 If PathVersion.Substring(0, 11) = StringResources.GetString(1083331410) Then
-                    Dim ver1 As Integer = Integer.Parse(PathVersion.Substring(11, PathVersion.Length - 11))
-                    PathVersion = Me.Prefix.Split(ObscureBreak)(4).ToLower
+                    Dim ValueVersion As Integer = Integer.Parse(PathVersion.Substring(11, PathVersion.Length - 11))
+                    PathVersion = Me.Prefix.Split(Separators)(4).ToLower
                     If PathVersion.Substring(0, 6) = StringResources.GetString(1083331436) Then
-                        Dim ver2 As Integer = Integer.Parse(PathVersion.Substring(6, PathVersion.Length - 6))
-                        If ver1 = ver2 Then
-                            Dim Fragments As String() = pValue.Split(ObscureBreak)
+                        Dim PrefixVersion As Integer = Integer.Parse(PathVersion.Substring(6, PathVersion.Length - 6))
+                        If ValueVersion = PrefixVersion Then
+                            Dim Fragments As String() = pValue.Split(Separators)
                             Dim RemainingKey As String = Me.Root
                             For i As Integer = 5 To Fragments.Length - 1
                                 RemainingKey &= "\" & Fragments(i)
